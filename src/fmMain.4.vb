@@ -1068,11 +1068,11 @@ Partial Public Class fmMain
     End Function
 
     Private Sub ChangePara(ByVal ch As Integer)
-        ' Any parameter change voids both zero-scale and full-scale results for the channel. Fsr
-        ' ends at 2097152, the same default used after a new zero-scale.
+        ' Any parameter change voids both zero-scale and full-scale results for the channel: Zsr
+        ' and Fsr go back to their defaults, 8388608 and 2097152.
         AdcCalib(BselNum).zsEnd(ch) = 0
         AdcCalib(BselNum).fsEnd(ch) = 0
-        AdcCalib(BselNum).Fsr(ch) = 8388608
+        AdcCalib(BselNum).Zsr(ch) = 8388608
         AdcCalib(BselNum).Fsr(ch) = 2097152
         lblZsrCh(ch).Text = ""
         lblFsrCh(ch).Text = ""

@@ -23,7 +23,7 @@ Partial Public Class fmMain
 
         ' Index 2 is the button that marks both units available, matching Ava = 1 below.
         rdoCalib(2).Checked = True
-        BselNum = 0
+        BselNum = TabControl1.SelectedIndex
 
         AdcCalib(0).Ava = 1
         AdcCalib(1).Ava = 1
