@@ -226,6 +226,8 @@ Partial Public Class fmMain
 
         ' Each tick runs one step of at most one command. cmdMode: 0 idle, 1 ENQ, 2 P, 3 C, 6 R, 4
         ' F, 5 free scan. A calibration chains P, then C, then R, then back to idle.
+        ' Mono never raises DataReceived, so the receive handler is called from here on Mono.
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso SerialPort1.IsOpen Then SerialPort1_DataReceived(SerialPort1, Nothing)
         Select Case cmdMode
             Case 0 '　標準
                 Exit Sub
