@@ -5,4 +5,4 @@ set -e
 apt-get update
 DEBIAN_FRONTEND=noninteractive apt-get install -y mono-runtime mono-devel \
     libmono-system-windows-forms4.0-cil libmono-i18n-cjk4.0-cil libmono-system-xml-linq4.0-cil \
-    xvfb socat gcc fonts-ipafont-gothic
+    xvfb openbox socat gcc fonts-ipafont-gothic
