@@ -75,6 +75,7 @@ Partial Public Class fmMain
             ' command is caught by the response timeout.
             SerialPort1.Write(sdata)
         Catch ex As Exception
+            msgText = ex.Message
             MessageBox.Show(msgText, "エラー", _
                 MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -100,7 +101,7 @@ Partial Public Class fmMain
         SerialPort1.Read(ByteArray, 0, bytes)
         rcvStr = sjis.GetString(ByteArray)
 
-        For wrk = 0 To bytes - 1
+        For wrk = 0 To rcvStr.Length - 1
             ' RsStep is shared with the timer-driven command routines: 0 waits for STX (Chr(2)), 1
             ' collects characters until ETX (Chr(3)), and 2 means RecData holds one complete
             ' reply.
@@ -597,6 +598,8 @@ Partial Public Class fmMain
         Else
             cmdMode = 0
         End If
+        ' A calibration waiting for its P is dropped with the failed command.
+        calibRsv = 0
         cmdModesub = 0
         Timer1.Enabled = True
     End Sub
@@ -629,7 +632,11 @@ Partial Public Class fmMain
         ' キャンセル以外なら処理
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
-            WriteCalibData(SaveFileDialog1.FileName)
+            If WriteCalibData(SaveFileDialog1.FileName) = 0 Then
+                msgText = "ファイルを出力できませんでした。"
+                MessageBox.Show(msgText, "エラー", _
+                    MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
 
         End If
         'フォームコントロールが必要ないときは、Disposeを実行(メモリを開放)

@@ -132,6 +132,8 @@ Partial Public Class fmMain
         ' DrawString with a StringFormat takes a RectangleF, so the integer bounds are converted.
         Dim _TabHeaderBounds As New System.Drawing.RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
         e.Graphics.DrawString(Me.TabControl1.TabPages(e.Index).Text, Me.TabControl1.TabPages(e.Index).Font, _ForegroundColor, _TabHeaderBounds, _StringFlags)
+        _ForegroundColor.Dispose()
+        _StringFlags.Dispose()
 
         ' Strip from the 3D border width to the page's left edge, as tall as the page, filled with
         ' the page colour.
@@ -155,6 +157,7 @@ Partial Public Class fmMain
         g = Me.Panel1.CreateGraphics
         ' Redraws the etched border over the whole client area on every repaint.
         ControlPaint.DrawBorder3D(g, Me.Panel1.ClientRectangle, Border3DStyle.Etched)
+        g.Dispose()
     End Sub
 
     Private Sub rdoSel01_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdoSel01.CheckedChanged

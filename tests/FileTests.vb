@@ -26,6 +26,12 @@ Public Class FileTests
             Assert.Contains(vbTab & ".ORG" & vbTab & "H'800" & NL & vbTab & ".EXPORT" & vbTab & "__CAT313_CALIB_1" & NL & "__CAT313_CALIB_1:" & NL & Data("008CCCCD", 0, "ZS") & NL & Data("00200000", 0, "FS"), src)
             Assert.Contains(vbTab & ".ORG" & vbTab & "H'840" & NL & vbTab & ".EXPORT" & vbTab & "__CAT313_CALIB_2" & NL & "__CAT313_CALIB_2:" & NL & Data("00800000", 0, "ZS"), src)
             Assert.EndsWith(Data("00200000", 7, "FS") & NL & vbCrLf & vbTab & ".END" & NL, src)
+            ' The file open elsewhere: overwrite asked, then the failure told.
+            Using lock As New FileStream(Out, FileMode.Open, FileAccess.Read, FileShare.None)
+                ui.Click("btnDataOut", DialogResult.Yes, DialogResult.OK)
+                ui.Pump(300)
+            End Using
+            Assert.Equal("ファイルを出力できませんでした。", ui.Boxes.Last())
         End Using
     End Sub
 

@@ -64,9 +64,23 @@ Public Class ScanTests
             Assert.Equal(Chr(2) & "P0:1 179" & Chr(3), Frame(ui, p))
             p.Write(Chr(2) & "P0:N" & Chr(3))
             Assert.True(ui.Until(Function() ui.Boxes.Count = 1))
+            ' The next channel setting's P runs no calibration left from the failed one.
+            ui.Pick("cmbRange0", 8)
+            Frame(ui, p)
+            p.Write(Chr(2) & "P0:O" & Chr(3))
+            Assert.True(ui.Idle())
+            ui.Pump(300)
+            Assert.Equal(0, p.BytesToRead)
+            ' A reply with a Shift-JIS character, its ETX in a later read.
             ui.Click("btnChZs")
             Frame(ui, p)
+            p.Write(New Byte() {2, &H82, &HA0}, 0, 3)
+            ui.Pump(300)
+            p.Write(Chr(3))
             Assert.True(ui.Until(Function() ui.Boxes.Count = 2))
+            ui.Click("btnChZs")
+            Frame(ui, p)
+            Assert.True(ui.Until(Function() ui.Boxes.Count = 3))
             Assert.True(ui.Boxes.All(Function(m) m.StartsWith("CAT応答異常!!")))
             ui.Click("btnFreeScan")
             Assert.Equal(Chr(2) & "F0:S" & Chr(3), Frame(ui, p))
@@ -74,7 +88,7 @@ Public Class ScanTests
             Assert.Equal(Chr(2) & "G0:" & Chr(3), Frame(ui, p))
             p.Write(Chr(2) & "G0:N" & Chr(3))
             Assert.Equal(Chr(2) & "F0:E" & Chr(3), Frame(ui, p))
-            Assert.Equal(3, ui.Boxes.Count)
+            Assert.Equal(4, ui.Boxes.Count)
         End Using
     End Sub
 End Class

@@ -85,6 +85,7 @@ Public Class Ui
     End Sub
 
     Private Sub boxTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles boxTimer.Tick
+        answered.RemoveAll(Function(b) Not b.Visible)
         For Each box As Form In Application.OpenForms
             If box Is Form OrElse Not box.Visible OrElse answered.Contains(box) Then Continue For
             answered.Add(box)
@@ -94,7 +95,7 @@ Public Class Ui
             ElseIf SaveAs IsNot Nothing Then
                 ' The save dialog: the file name typed into its name box, then its Save button.
                 box.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = SaveAs
-                CType(box.AcceptButton, Button).PerformClick()
+                box.BeginInvoke(New MethodInvoker(AddressOf CType(box.AcceptButton, Button).PerformClick))
             Else
                 box.DialogResult = DialogResult.Cancel
             End If
