@@ -4,7 +4,7 @@ Partial Public Class fmMain
     Inherits System.Windows.Forms.Form
 
     Private Function WriteComNum() As Integer
-        Dim seting As String = AppPath & ComNumFile
+        Dim filename As String = AppPath & ComNumFile
 
         ' Returns 1 on success and 0 when the folder is missing or the file cannot be created or
         ' written. An existing file is overwritten.
@@ -15,18 +15,16 @@ Partial Public Class fmMain
         'Write
         'ファイルが既存のとき上書きする
         Dim writer As System.IO.StreamWriter
-        Dim writing As String
         Try
             'StreamWriter を作成する
-            writer = New System.IO.StreamWriter(seting, False)
+            writer = New System.IO.StreamWriter(filename, False)
         Catch ex As Exception
             Return 0
         End Try
         'StreamWriter に書き込む
         Try
             'StreamWriter に書き込む
-            writing = comNum.ToString & vbCrLf
-            writer.Write(writing)
+            writer.Write(comNum.ToString & vbCrLf)
         Catch ex As Exception
             writer.Close()
             Return 0
@@ -39,8 +37,6 @@ Partial Public Class fmMain
     End Function
 
     Private Sub SerialOpen()
-        Dim Errmsg As Exception
-
         ' PortName cannot be changed while the port is open, so any open port is closed first.
         If comOpenFlag = 1 Then
             SerialPort1.Close()
@@ -52,10 +48,9 @@ Partial Public Class fmMain
         Try
             SerialPort1.Open()
         Catch ex As Exception
-            Errmsg = ex
             comPortError = 1
             ' msgText keeps the open error so callers can display it after checking comPortError.
-            msgText = Errmsg.Message
+            msgText = ex.Message
         End Try
 
         If comPortError = 0 Then
@@ -143,7 +138,6 @@ Partial Public Class fmMain
 
     Private Sub fmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim ret As DialogResult
-        Dim ioflag As Boolean
 
         msgText = "プログラムを終了します。" & vbCrLf
         msgText &= "よろしいですか？"
@@ -156,8 +150,7 @@ Partial Public Class fmMain
             End If
 
             ' The port number is saved only when the user changed it and the last open succeeded.
-            ioflag = (comChangeFlag = 1 And comPortError = 0)
-            If ioflag Then
+            If comChangeFlag = 1 And comPortError = 0 Then
                 WriteComNum()
             End If
         Else
@@ -170,7 +163,7 @@ Partial Public Class fmMain
         Me.Close()
     End Sub
 
-    Private Sub cmbPort_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbComPort.SelectionChangeCommitted
+    Private Sub cmbComPort_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbComPort.SelectionChangeCommitted
         'ComBoBox変更
 
         Dim wk As String
@@ -275,21 +268,20 @@ Partial Public Class fmMain
     End Sub
 
     Private Sub PcmdProc()
-        Dim sm As Integer = 0
-        Dim ChReceive As String = ""
+        Dim chStr As String = ""
 
         Select Case cmdModesub
             Case 0
                 '　Pコマンド送信
-                ChReceive = GetChStr(calibCh)
+                chStr = GetChStr(calibCh)
                 ' Frame layout: STX, "P", channel hex digit, ":", chop index, filter item text,
                 ' range index, ETX. The device acknowledges with "P<ch>:O".
-                Pcmd = Chr(2) & "P" & ChReceive & ":"
+                Pcmd = Chr(2) & "P" & chStr & ":"
                 Pcmd &= cmbChop(calibCh).SelectedIndex.ToString
                 Pcmd &= cmbFw(calibCh).SelectedItem.ToString
                 Pcmd &= cmbRange(calibCh).SelectedIndex.ToString
                 Pcmd &= Chr(3)
-                Pres = "P" & ChReceive & ":O"
+                Pres = "P" & chStr & ":O"
                 comByteData = sjis.GetBytes(Pcmd)
                 ' RsStep is reset before sending, not after, so a fast reply that starts arriving
                 ' on the receive thread is not discarded mid-frame.
@@ -329,25 +321,24 @@ Partial Public Class fmMain
     End Sub
 
     Private Sub CcmdProc()
-        Dim sm As Integer = 0
-        Dim ChReceive As String = ""
+        Dim chStr As String = ""
 
         Select Case cmdModesub
             Case 0
                 '　Cコマンド送信
-                ChReceive = GetChStr(calibCh)
+                chStr = GetChStr(calibCh)
                 ' calibSel 1 is self zero-scale (B...Z), 2 is system zero-scale (C...Z), and 3 is
                 ' system full-scale (C...F). Each is followed by the matching R or S read-back.
                 Select Case calibSel
                     Case 1
-                        Ccmd = Chr(2) & "B" & ChReceive & ":Z" & Chr(3)
-                        Cres = "B" & ChReceive & ":O"
+                        Ccmd = Chr(2) & "B" & chStr & ":Z" & Chr(3)
+                        Cres = "B" & chStr & ":O"
                     Case 2
-                        Ccmd = Chr(2) & "C" & ChReceive & ":Z" & Chr(3)
-                        Cres = "C" & ChReceive & ":O"
+                        Ccmd = Chr(2) & "C" & chStr & ":Z" & Chr(3)
+                        Cres = "C" & chStr & ":O"
                     Case 3
-                        Ccmd = Chr(2) & "C" & ChReceive & ":F" & Chr(3)
-                        Cres = "C" & ChReceive & ":O"
+                        Ccmd = Chr(2) & "C" & chStr & ":F" & Chr(3)
+                        Cres = "C" & chStr & ":O"
                 End Select
                 comByteData = sjis.GetBytes(Ccmd)
                 RsStep = 0
@@ -379,25 +370,24 @@ Partial Public Class fmMain
     End Sub
 
     Private Sub RcmdProc()
-        Dim sm As Integer = 0
-        Dim ChReceive As String = ""
+        Dim chStr As String = ""
         Dim reVal As String = ""
         Dim wVal As Integer
 
         Select Case cmdModesub
             Case 0
                 '　Rコマンド送信
-                ChReceive = GetChStr(calibCh)
+                chStr = GetChStr(calibCh)
                 Select Case calibSel
                     Case 1
-                        Rcmd = Chr(2) & "S" & ChReceive & ":Z" & Chr(3)
-                        Rres = "S" & ChReceive & ":O"
+                        Rcmd = Chr(2) & "S" & chStr & ":Z" & Chr(3)
+                        Rres = "S" & chStr & ":O"
                     Case 2
-                        Rcmd = Chr(2) & "R" & ChReceive & ":Z" & Chr(3)
-                        Rres = "R" & ChReceive & ":O"
+                        Rcmd = Chr(2) & "R" & chStr & ":Z" & Chr(3)
+                        Rres = "R" & chStr & ":O"
                     Case 3
-                        Rcmd = Chr(2) & "R" & ChReceive & ":F" & Chr(3)
-                        Rres = "R" & ChReceive & ":O"
+                        Rcmd = Chr(2) & "R" & chStr & ":F" & Chr(3)
+                        Rres = "R" & chStr & ":O"
                 End Select
                 comByteData = sjis.GetBytes(Rcmd)
                 RsStep = 0
@@ -458,25 +448,24 @@ Partial Public Class fmMain
 
 
     Private Sub FcmdProc()
-        Dim sm As Integer = 0
-        Dim ChReceive As String = ""
+        Dim cmdHead As String = ""
 
         Select Case cmdModesub
             Case 0
                 '　Fコマンド送信
                 If BselNum = 0 Then
-                    ChReceive = "F0:"
+                    cmdHead = "F0:"
                     Fres = "F0:O"
                 Else
-                    ChReceive = "F8:"
+                    cmdHead = "F8:"
                     Fres = "F8:O"
                 End If
                 ' freeMode 0 sends start (S) and 1 sends end (E). freeMode changes only after the
                 ' device acknowledges, so a failed stop leaves scanning state unchanged.
                 If freeMode = 0 Then
-                    Fcmd = Chr(2) & ChReceive & "S" & Chr(3)
+                    Fcmd = Chr(2) & cmdHead & "S" & Chr(3)
                 Else
-                    Fcmd = Chr(2) & ChReceive & "E" & Chr(3)
+                    Fcmd = Chr(2) & cmdHead & "E" & Chr(3)
                 End If
                 comByteData = sjis.GetBytes(Fcmd)
                 RsStep = 0
@@ -517,9 +506,8 @@ Partial Public Class fmMain
     End Sub
 
     Private Sub GcmdProc()
-        Dim sm, bChNum As Integer
+        Dim bChNum As Integer
         Dim rdStr As String
-        Dim ChReceive As String = ""
         Dim reVal As String = ""
         Dim wVal As Integer
 
@@ -647,9 +635,6 @@ Partial Public Class fmMain
     Private Function CalibEndCheck() As Integer
         Dim ret As Integer
         Dim lpcnt As Integer
-        Dim ad As Integer
-        Dim chkAD As Boolean
-        Dim fsend As Boolean
 
         Dim re As DialogResult
 
@@ -659,10 +644,8 @@ Partial Public Class fmMain
         For lpcnt = 0 To 7
             '0ch -7ch チェック
             If AdcCalib(0).Ava = 1 Then
-                chkAD = AdcCalib(0).chk(lpcnt)
-                If chkAD = True Then
-                    fsend = (AdcCalib(0).fsEnd(lpcnt) = 1)
-                    If fsend = False Then
+                If AdcCalib(0).chk(lpcnt) = True Then
+                    If AdcCalib(0).fsEnd(lpcnt) <> 1 Then
                         ret = 1
                         Exit For
                     End If
@@ -670,10 +653,8 @@ Partial Public Class fmMain
             End If
             '8ch -15ch チェック
             If AdcCalib(1).Ava = 1 Then
-                chkAD = AdcCalib(1).chk(lpcnt)
-                If chkAD = True Then
-                    fsend = (AdcCalib(1).fsEnd(lpcnt) = 1)
-                    If fsend = False Then
+                If AdcCalib(1).chk(lpcnt) = True Then
+                    If AdcCalib(1).fsEnd(lpcnt) <> 1 Then
                         ret = 1
                         Exit For
                     End If
@@ -710,7 +691,7 @@ Partial Public Class fmMain
         ' Slots 0..40. Both boards present needs 23 header lines (index 0..22) and 40 table lines
         ' (index 0..39), so adding lines per board means resizing this array.
         Dim prt(40) As String
-        Dim i, lpcnt, j, cCnt As Integer
+        Dim lpcnt, j, cCnt As Integer
 
         ' Shift JIS を指定
         Try
@@ -815,7 +796,7 @@ Partial Public Class fmMain
 
     End Function
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCnnCheck.Click
+    Private Sub btnCnnCheck_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCnnCheck.Click
         Dim ret As DialogResult
 
         If cmdMode = 5 Then
