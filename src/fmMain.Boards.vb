@@ -43,14 +43,14 @@ Partial Public Class fmMain
             cmbFw(i).SelectedIndex = 15
             AdcCalib(0).fwIdx(i) = 15
             AdcCalib(1).fwIdx(i) = 15
-            cmbRange(i).SelectedIndex = 9
-            AdcCalib(0).rangeIdx(i) = 9
-            AdcCalib(1).rangeIdx(i) = 9
+            cmbRange(i).SelectedIndex = RANGE_DFLT
+            AdcCalib(0).rangeIdx(i) = RANGE_DFLT
+            AdcCalib(1).rangeIdx(i) = RANGE_DFLT
 
-            AdcCalib(0).Zsr(i) = &H800000
-            AdcCalib(0).Fsr(i) = &H200000
-            AdcCalib(1).Zsr(i) = &H800000
-            AdcCalib(1).Fsr(i) = &H200000
+            AdcCalib(0).Zsr(i) = CH_ZS_DFLT
+            AdcCalib(0).Fsr(i) = CH_FS_DFLT
+            AdcCalib(1).Zsr(i) = CH_ZS_DFLT
+            AdcCalib(1).Fsr(i) = CH_FS_DFLT
             lblAdcCh(i).Text = ""
             lblZsrCh(i).Text = ""
             lblFsrCh(i).Text = ""
@@ -60,8 +60,8 @@ Partial Public Class fmMain
             AdcCalib(1).fsEnd(i) = 0
         Next
 
-        AdcCalib(0).selfZsr = &H800000
-        AdcCalib(1).selfZsr = &H800000
+        AdcCalib(0).selfZsr = CH_ZS_DFLT
+        AdcCalib(1).selfZsr = CH_ZS_DFLT
         lblAdcZsr.Text = ""
 
         cmbChSystem.SelectedIndex = 0
@@ -110,9 +110,9 @@ Partial Public Class fmMain
 
         Call ControlAva()
 
-        ' Leaving mode 5 also resets cmdModesub to 0.
-        If (cmdMode = 5) Then '自由扫描时切换单元
-            cmdMode = 4
+        ' Leaving the free scan (G_ID) also resets cmdModesub to 0.
+        If (cmdMode = G_ID) Then '自由扫描时切换单元
+            cmdMode = F_ID
             cmdModesub = 0
         End If
     End Sub

@@ -97,14 +97,13 @@ Partial Public Class fmMain
         rcvStr = sjis.GetString(ByteArray)
 
         For wrk = 0 To rcvStr.Length - 1
-            ' RsStep is shared with the timer-driven command routines: 0 waits for STX (Chr(2)), 1
-            ' collects characters until ETX (Chr(3)), and 2 means RecData holds one complete
-            ' reply.
+            ' RsStep is shared with the timer-driven command routines: 0 waits for STX, 1 collects
+            ' characters until ETX, and 2 means RecData holds one complete reply.
             Select Case RsStep
                 Case 0
                     ' Waiting for STX. Setting the loop index to the STX position makes Next
                     ' resume just after it, so STX is never stored in RecData.
-                    SpNum = rcvStr.IndexOf(Chr(2))
+                    SpNum = rcvStr.IndexOf(STX)
                     If SpNum >= 0 Then
                         recByteCount = 0
                         RsStep = 1
@@ -113,7 +112,7 @@ Partial Public Class fmMain
                     End If
                 Case 1
                     wc = rcvStr.Chars(wrk)
-                    If wc = Chr(3) Then
+                    If wc = ETX Then
                         RsStep = 2
                         comByteData = sjis.GetBytes(RecData)
                     Else
@@ -174,7 +173,7 @@ Partial Public Class fmMain
         End If
         ' Port changes are refused during free scan, and the combo box is set back to the current
         ' port name.
-        If cmdMode = 5 Then
+        If cmdMode = G_ID Then
             MesStopFscan()
             cmbComPort.Text = comName
             Exit Sub
@@ -203,7 +202,7 @@ Partial Public Class fmMain
         Dim wk As String
         Dim BrateNum As Integer
 
-        If cmdMode = 5 Then
+        If cmdMode = G_ID Then
             MesStopFscan()
             cmbBrate.Text = SerialPort1.BaudRate.ToString
             Exit Sub
@@ -218,24 +217,24 @@ Partial Public Class fmMain
     ' Timer1.Tick イベントハンドラ
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
 
-        ' Each tick runs one step of at most one command. cmdMode: 0 idle, 1 ENQ, 2 P, 3 C, 6 R, 4
-        ' F, 5 free scan. A calibration chains P, then C, then R, then back to idle.
+        ' Each tick runs one step of at most one command. cmdMode names the command, G_ID
+        ' being the free scan. A calibration chains P, then C, then R, then back to idle.
         ' Mono never raises DataReceived, so the receive handler is called from here on Mono.
         If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso SerialPort1.IsOpen Then SerialPort1_DataReceived(SerialPort1, Nothing)
         Select Case cmdMode
-            Case 0 '　標準
+            Case NON_ID '　標準
                 Exit Sub
-            Case 1 '　初期表示　ENQ送信応答待ち
+            Case ENQ_ID '　初期表示　ENQ送信応答待ち
                 EnqCmdProc()
-            Case 2 '　P CMD送信
+            Case P_ID '　P CMD送信
                 PcmdProc()
-            Case 3 '　C CMD送信
+            Case C_ID '　C CMD送信
                 CcmdProc()
-            Case 6 '　R CMD送信
+            Case R_ID '　R CMD送信
                 RcmdProc()
-            Case 4 '　F CMD送信
+            Case F_ID '　F CMD送信
                 FcmdProc()
-            Case 5 '　フリースキャン
+            Case G_ID '　フリースキャン
                 GcmdProc()
         End Select
     End Sub
@@ -254,14 +253,14 @@ Partial Public Class fmMain
                 ' 応答待ち
                 If RsStep = 2 Then
                     Dim rc As Char = RecData.Chars(0)
-                    If rc = Chr(16) Then
+                    If rc = ACK Then
                         'ready
                     Else
                         'DLE以外はエラー
                     End If
                 Else
                 End If
-                cmdMode = 0
+                cmdMode = NON_ID
                 cmdModesub = 0
 
         End Select
@@ -276,11 +275,11 @@ Partial Public Class fmMain
                 chStr = GetChStr(calibCh)
                 ' Frame layout: STX, "P", channel hex digit, ":", chop index, filter item text,
                 ' range index, ETX. The device acknowledges with "P<ch>:O".
-                Pcmd = Chr(2) & "P" & chStr & ":"
+                Pcmd = STX & "P" & chStr & ":"
                 Pcmd &= cmbChop(calibCh).SelectedIndex.ToString
                 Pcmd &= cmbFw(calibCh).SelectedItem.ToString
                 Pcmd &= cmbRange(calibCh).SelectedIndex.ToString
-                Pcmd &= Chr(3)
+                Pcmd &= ETX
                 Pres = "P" & chStr & ":O"
                 comByteData = sjis.GetBytes(Pcmd)
                 ' RsStep is reset before sending, not after, so a fast reply that starts arriving
@@ -298,10 +297,10 @@ Partial Public Class fmMain
                     If RecData = Pres Then
                         'OK OR NG ？
                         If calibRsv = 1 Then
-                            cmdMode = 3
+                            cmdMode = C_ID
                             calibRsv = 0
                         Else
-                            cmdMode = 0
+                            cmdMode = NON_ID
                         End If
                         cmdModesub = 0
                     Else
@@ -327,17 +326,17 @@ Partial Public Class fmMain
             Case 0
                 '　Cコマンド送信
                 chStr = GetChStr(calibCh)
-                ' calibSel 1 is self zero-scale (B...Z), 2 is system zero-scale (C...Z), and 3 is
-                ' system full-scale (C...F). Each is followed by the matching R or S read-back.
+                ' Self zero-scale sends B...Z, system zero-scale C...Z, and system full-scale
+                ' C...F. Each is followed by the matching R or S read-back.
                 Select Case calibSel
-                    Case 1
-                        Ccmd = Chr(2) & "B" & chStr & ":Z" & Chr(3)
+                    Case ZS_SELF_CALIB
+                        Ccmd = STX & "B" & chStr & ":Z" & ETX
                         Cres = "B" & chStr & ":O"
-                    Case 2
-                        Ccmd = Chr(2) & "C" & chStr & ":Z" & Chr(3)
+                    Case ZS_SYSTEM_CALIB
+                        Ccmd = STX & "C" & chStr & ":Z" & ETX
                         Cres = "C" & chStr & ":O"
-                    Case 3
-                        Ccmd = Chr(2) & "C" & chStr & ":F" & Chr(3)
+                    Case FS_SYSTEM_CALIB
+                        Ccmd = STX & "C" & chStr & ":F" & ETX
                         Cres = "C" & chStr & ":O"
                 End Select
                 comByteData = sjis.GetBytes(Ccmd)
@@ -350,7 +349,7 @@ Partial Public Class fmMain
                 ' 応答待ち
                 If RsStep = 2 Then
                     If RecData = Cres Then
-                        cmdMode = 6
+                        cmdMode = R_ID
                         cmdModesub = 0
                     Else
                         '応答エラー
@@ -379,14 +378,14 @@ Partial Public Class fmMain
                 '　Rコマンド送信
                 chStr = GetChStr(calibCh)
                 Select Case calibSel
-                    Case 1
-                        Rcmd = Chr(2) & "S" & chStr & ":Z" & Chr(3)
+                    Case ZS_SELF_CALIB
+                        Rcmd = STX & "S" & chStr & ":Z" & ETX
                         Rres = "S" & chStr & ":O"
-                    Case 2
-                        Rcmd = Chr(2) & "R" & chStr & ":Z" & Chr(3)
+                    Case ZS_SYSTEM_CALIB
+                        Rcmd = STX & "R" & chStr & ":Z" & ETX
                         Rres = "R" & chStr & ":O"
-                    Case 3
-                        Rcmd = Chr(2) & "R" & chStr & ":F" & Chr(3)
+                    Case FS_SYSTEM_CALIB
+                        Rcmd = STX & "R" & chStr & ":F" & ETX
                         Rres = "R" & chStr & ":O"
                 End Select
                 comByteData = sjis.GetBytes(Rcmd)
@@ -407,11 +406,11 @@ Partial Public Class fmMain
                         reVal = RecData.Substring(4)
                         wVal = System.Convert.ToInt32(reVal, 16)
                         Select Case calibSel
-                            Case 1
+                            Case ZS_SELF_CALIB
                                 lblAdcZsr.Text = reVal
                                 ' Self calibration stores one value per board, not per channel.
                                 AdcCalib(BselNum).selfZsr = wVal
-                            Case 2
+                            Case ZS_SYSTEM_CALIB
                                 AdcCalib(BselNum).zsEnd(calibCh) = 1
                                 lblZsrCh(calibCh).Text = reVal
                                 AdcCalib(BselNum).Zsr(calibCh) = wVal
@@ -420,14 +419,14 @@ Partial Public Class fmMain
                                 ' A new zero-scale result invalidates full scale: the flag is
                                 ' cleared and Fsr goes back to the default, so full-scale
                                 ' calibration must be repeated on this channel.
-                                AdcCalib(BselNum).Fsr(calibCh) = 2097152
-                            Case 3
+                                AdcCalib(BselNum).Fsr(calibCh) = CH_FS_DFLT
+                            Case FS_SYSTEM_CALIB
                                 AdcCalib(BselNum).fsEnd(calibCh) = 1
                                 lblFsrCh(calibCh).Text = reVal
                                 AdcCalib(BselNum).Fsr(calibCh) = wVal
                         End Select
 
-                        cmdMode = 0
+                        cmdMode = NON_ID
                         cmdModesub = 0
                     Else
                         '応答エラー
@@ -463,9 +462,9 @@ Partial Public Class fmMain
                 ' freeMode 0 sends start (S) and 1 sends end (E). freeMode changes only after the
                 ' device acknowledges, so a failed stop leaves scanning state unchanged.
                 If freeMode = 0 Then
-                    Fcmd = Chr(2) & cmdHead & "S" & Chr(3)
+                    Fcmd = STX & cmdHead & "S" & ETX
                 Else
-                    Fcmd = Chr(2) & cmdHead & "E" & Chr(3)
+                    Fcmd = STX & cmdHead & "E" & ETX
                 End If
                 comByteData = sjis.GetBytes(Fcmd)
                 RsStep = 0
@@ -480,11 +479,11 @@ Partial Public Class fmMain
                         If freeMode = 0 Then
                             freeMode = 1
                             btnFreeScan.Text = "スキャン停止"
-                            cmdMode = 5
+                            cmdMode = G_ID
                         Else
                             freeMode = 0
                             btnFreeScan.Text = "スキャン開始"
-                            cmdMode = 0
+                            cmdMode = NON_ID
                         End If
                         cmdModesub = 0
 
@@ -517,10 +516,10 @@ Partial Public Class fmMain
                 RsStep = 0
                 comResDelay = 5
                 If BselNum = 0 Then
-                    Gcmd = Chr(2) & "G0:" & Chr(3)
+                    Gcmd = STX & "G0:" & ETX
                     Gres = "G0:O"
                 Else
-                    Gcmd = Chr(2) & "G8:" & Chr(3)
+                    Gcmd = STX & "G8:" & ETX
                     Gres = "G8:O"
                 End If
                 comByteData = sjis.GetBytes(Gcmd)
@@ -581,10 +580,10 @@ Partial Public Class fmMain
             MessageBoxButtons.OK, MessageBoxIcon.Error)
         ' An error during free scan goes to the F command. Since freeMode is still 1, that sends
         ' the stop request to the device instead of leaving it scanning.
-        If cmdMode = 5 Then
-            cmdMode = 4
+        If cmdMode = G_ID Then
+            cmdMode = F_ID
         Else
-            cmdMode = 0
+            cmdMode = NON_ID
         End If
         ' A calibration waiting for its P is dropped with the failed command.
         calibRsv = 0
@@ -744,13 +743,13 @@ Partial Public Class fmMain
 
             If AdcCalib(0).Ava = 1 Then
                 prt(1) = vbCrLf & vbTab & ".ORG" & vbTab & "H'800"
-                prt(2) = vbTab & ".EXPORT" & vbTab & "__CAT313_CALIB_1"
-                prt(3) = "__CAT313_CALIB_1:"
+                prt(2) = vbTab & ".EXPORT" & vbTab & TABLE_NAME1
+                prt(3) = TABLE_NAME1 & ":"
                 j = cCnt + 3
                 For lpcnt = 0 To 7
                     cCnt = j + (lpcnt << 1)
                     wVal = "AIN" & lpcnt.ToString
-                    ' X8 pads to 8 hex digits, e.g. 2097152 is written as H'00200000.
+                    ' X8 pads to 8 hex digits, e.g. CH_FS_DFLT is written as H'00200000.
                     prt(cCnt + 0) = vbTab & ".DATA.L" & vbTab & "H'" & String.Format("{0:X8}", AdcCalib(0).Zsr(lpcnt))
                     prt(cCnt + 1) = vbTab & ".DATA.L" & vbTab & "H'" & String.Format("{0:X8}", AdcCalib(0).Fsr(lpcnt))
                     prt(cCnt + 0) &= vbTab & ";*" & wVal & ":ZS"
@@ -764,8 +763,8 @@ Partial Public Class fmMain
                 ' starts at H'800 + H'40 = H'840. This address is fixed even when board 0 is
                 ' absent.
                 prt(cCnt + 0) = vbCrLf & vbTab & ".ORG" & vbTab & "H'840"
-                prt(cCnt + 1) = vbTab & ".EXPORT" & vbTab & "__CAT313_CALIB_2"
-                prt(cCnt + 2) = "__CAT313_CALIB_2:"
+                prt(cCnt + 1) = vbTab & ".EXPORT" & vbTab & TABLE_NAME2
+                prt(cCnt + 2) = TABLE_NAME2 & ":"
                 j = cCnt + 3
                 For lpcnt = 0 To 7
                     cCnt = j + (lpcnt << 1)
@@ -799,12 +798,12 @@ Partial Public Class fmMain
     Private Sub btnCnnCheck_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCnnCheck.Click
         Dim ret As DialogResult
 
-        If cmdMode = 5 Then
+        If cmdMode = G_ID Then
             MesStopFscan()
             Exit Sub
         End If
 
-        If cmdMode <> 0 Then
+        If cmdMode <> NON_ID Then
             Exit Sub
         End If
 
@@ -818,7 +817,7 @@ Partial Public Class fmMain
             ' Clears all calibration results, then checks the link with ENQ. This is allowed only
             ' from idle.
             InitPara()
-            cmdMode = 1
+            cmdMode = ENQ_ID
             cmdModesub = 0
         End If
 
@@ -826,15 +825,15 @@ Partial Public Class fmMain
 
     Private Sub btnAdcZsr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdcZsr.Click
 
-        If cmdMode = 5 Then
+        If cmdMode = G_ID Then
             MesStopFscan()
             Exit Sub
         End If
 
-        If cmdMode = 0 Then
-            calibSel = 1
+        If cmdMode = NON_ID Then
+            calibSel = ZS_SELF_CALIB
             calibCh = cmbChSelf.SelectedIndex
-            cmdMode = 2
+            cmdMode = P_ID
             ' P goes first, with calibRsv set, so the channel's options are applied to the device
             ' before the calibration command.
             calibRsv = 1
@@ -848,12 +847,12 @@ Partial Public Class fmMain
         Dim cCnt As Integer = 0
         Dim ret As DialogResult
 
-        If cmdMode = 5 Then
+        If cmdMode = G_ID Then
             MesStopFscan()
             Exit Sub
         End If
 
-        If cmdMode = 0 Then
+        If cmdMode = NON_ID Then
             calibCh = cmbChSystem.SelectedIndex
             ' cCnt is used as a skip flag: it stays 0 to proceed and becomes 1 if the user
             ' declines recalibration. The question is asked only when full scale is already done.
@@ -869,9 +868,9 @@ Partial Public Class fmMain
                 End If
             End If
             If cCnt = 0 Then
-                calibSel = 2
+                calibSel = ZS_SYSTEM_CALIB
                 calibCh = cmbChSystem.SelectedIndex
-                cmdMode = 2
+                cmdMode = P_ID
                 calibRsv = 1
                 cmdModesub = 0
             End If
@@ -881,17 +880,17 @@ Partial Public Class fmMain
 
     Private Sub btnChFs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChFs.Click
 
-        If cmdMode = 5 Then
+        If cmdMode = G_ID Then
             MesStopFscan()
             Exit Sub
         End If
 
-        If cmdMode = 0 Then
+        If cmdMode = NON_ID Then
             calibCh = cmbChSystem.SelectedIndex
             ' Full-scale calibration requires a finished zero-scale on the same channel.
             If AdcCalib(BselNum).zsEnd(calibCh) = 1 Then
-                calibSel = 3
-                cmdMode = 2
+                calibSel = FS_SYSTEM_CALIB
+                cmdMode = P_ID
                 calibRsv = 1
                 cmdModesub = 0
             Else
@@ -908,8 +907,8 @@ Partial Public Class fmMain
 
         ' The same button starts scanning from idle and stops it during a scan. The F command
         ' picks the direction from freeMode.
-        If cmdMode = 0 Or cmdMode = 5 Then
-            cmdMode = 4
+        If cmdMode = NON_ID Or cmdMode = G_ID Then
+            cmdMode = F_ID
             cmdModesub = 0
         End If
 
@@ -968,7 +967,7 @@ Partial Public Class fmMain
             ' When the change is refused or free scan is running, the combo box is set back to the
             ' stored index so the display matches AdcCalib.
             If cmbChop(lpcnt).Focused = True Then
-                If cmdMode = 5 Then
+                If cmdMode = G_ID Then
                     MesStopFscan()
                     cmbChop(lpcnt).SelectedIndex = AdcCalib(BselNum).chopIdx(lpcnt)
                     Exit Sub
@@ -991,7 +990,7 @@ Partial Public Class fmMain
         Dim lpcnt As Integer
         For lpcnt = 0 To 7
             If cmbFw(lpcnt).Focused = True Then
-                If cmdMode = 5 Then
+                If cmdMode = G_ID Then
                     MesStopFscan()
                     cmbFw(lpcnt).SelectedIndex = AdcCalib(BselNum).fwIdx(lpcnt)
                     Exit Sub
@@ -1013,7 +1012,7 @@ Partial Public Class fmMain
         Dim ret, lpcnt As Integer
         For lpcnt = 0 To 7
             If cmbRange(lpcnt).Focused = True Then
-                If cmdMode = 5 Then
+                If cmdMode = G_ID Then
                     MesStopFscan()
                     cmbRange(lpcnt).SelectedIndex = AdcCalib(BselNum).rangeIdx(lpcnt)
                     Exit Sub
@@ -1059,17 +1058,17 @@ Partial Public Class fmMain
 
     Private Sub ChangePara(ByVal ch As Integer)
         ' Any parameter change voids both zero-scale and full-scale results for the channel: Zsr
-        ' and Fsr go back to their defaults, 8388608 and 2097152.
+        ' and Fsr go back to their defaults, CH_ZS_DFLT and CH_FS_DFLT.
         AdcCalib(BselNum).zsEnd(ch) = 0
         AdcCalib(BselNum).fsEnd(ch) = 0
-        AdcCalib(BselNum).Zsr(ch) = 8388608
-        AdcCalib(BselNum).Fsr(ch) = 2097152
+        AdcCalib(BselNum).Zsr(ch) = CH_ZS_DFLT
+        AdcCalib(BselNum).Fsr(ch) = CH_FS_DFLT
         lblZsrCh(ch).Text = ""
         lblFsrCh(ch).Text = ""
         ' Sends only a P command without calibRsv, so the new settings go to the device and the
         ' state machine returns to idle without calibrating.
         calibCh = ch
-        cmdMode = 2
+        cmdMode = P_ID
         cmdModesub = 0
     End Sub
 

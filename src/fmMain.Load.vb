@@ -7,7 +7,7 @@ Partial Public Class fmMain
         Dim CmboxMax As Integer = 8
 
         ' The separator is a full-width space, not an ASCII one.
-        Text = Text & "　Ver1.01"
+        Text = Text & "　" & ProgVersion
 
         ' Index order here (01, 10, 11) is the order other code sees through rdoCalib.
         rdoCalib = New System.Windows.Forms.RadioButton() {rdoSel01, rdoSel10, rdoSel11}
