@@ -31,8 +31,8 @@ Partial Public Class fmMain
         Next
 
 
-        ' Filter entries count up from 2 and are padded to three characters, e.g. index 0 gives "
-        ' 2" and index 10 gives " 12".
+        ' Filter entries count up from 2 and are padded to three characters, e.g. index 0 gives
+        ' "  2" and index 10 gives " 12".
         For i = 0 To fwList.Length - 1
             fwList(i) = (i + 2).ToString.PadLeft(3)
         Next

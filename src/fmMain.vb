@@ -166,7 +166,7 @@ Partial Public Class fmMain
 
     Dim AdcCalib(1) As AdcType  'ADCコントロール用構造体
 
-    Dim BselNum As Integer = -1          'ペン数
+    Dim BselNum As Integer = -1          '表示中のボード番号
 
     Dim cmdMode As Integer = 0              'プログラムモード
     Dim cmdModesub As Integer = 0              'プログラムモード
