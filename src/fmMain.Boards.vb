@@ -85,7 +85,7 @@ Partial Public Class fmMain
         Next
 
         ' Toggles 0 and 1 without reading TabControl1.SelectedIndex, so BselNum matches the shown
-        ' tab only while there are exactly two tabs and it starts on the first.
+        ' tab only while there are exactly two tabs (InitPara sets it from the shown tab).
         BselNum = 1 - BselNum
         For i = 0 To 7
             chkAdcCh(i).Checked = AdcCalib(BselNum).chk(i)
